@@ -319,8 +319,7 @@ Public Class Form1
                 Me.Label1.Refresh()
 
                 MessageBox.Show(Me, errText + vbCr + vbCr + "指定のファイルには元号データはありません。", "指定エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                ' Setting DataSource to an empty string clears the grid.
-                DataGridView1.DataSource = ""
+                DataGridView1.DataSource = Nothing
                 Exit Sub
             End If
 
@@ -945,7 +944,7 @@ IdentErr:
                 Me.Label1.Refresh()
 
                 MessageBox.Show(Me, errText + vbCr + vbCr + "指定のファイルには元号データはありません。", "指定エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                DataGridView1.DataSource = ""
+                DataGridView1.DataSource = Nothing
                 QGetDB.Focus()
                 Exit Sub
             End If
@@ -974,7 +973,7 @@ IdentErr:
         Me.Label1.Text = Me.stFileMsg0
         Me.Label1.Refresh()
 
-        DataGridView1.DataSource = ""
+        DataGridView1.DataSource = Nothing
         Me.QDelete.Enabled = False
     End Sub
 
