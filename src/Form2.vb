@@ -53,7 +53,10 @@ Public Class Form2
 
     Private Sub QRyakugou_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles QRyakugou.KeyPress
         ' KeyPress fires before the typed character is inserted, so this converts only the text
-        ' already present to narrow upper case.
+        ' already present to narrow upper case. Setting the text moves the caret to the start, so
+        ' the caret and selection are put back for the key to act on.
+        Dim iStart As Integer = QRyakugou.SelectionStart, iLength As Integer = QRyakugou.SelectionLength
         QRyakugou.Text = StrConv(QRyakugou.Text, vbNarrow).ToUpper()
+        QRyakugou.Select(iStart, iLength)
     End Sub
 End Class

@@ -1,4 +1,4 @@
-' The start and the settings file JKE3012.inf.
+' The start, the settings file JKE3012.inf and its dialog.
 Public Class StartTests
 
     Private ReadOnly settingsFile As String = IO.Path.Combine(My.Application.Info.DirectoryPath, stIniFile)
@@ -40,6 +40,18 @@ Public Class StartTests
         Finally
             IO.File.Delete(settingsFile)
         End Try
+    End Sub
+
+    ' Each key reaches the box as the character message that a key press sends it.
+    <Fact>
+    Public Sub AbbreviationTypedIntoTheSettingsDialogCanBeErased()
+        Using dialog As New Form2()
+            dialog.Show()
+            For Each key In "r" & ChrW(8) & "h"
+                CallPrivate(dialog.QRyakugou, "WndProc", Message.Create(dialog.QRyakugou.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero))
+            Next
+            Assert.Equal("h", dialog.QRyakugou.Text)
+        End Using
     End Sub
 
 End Class
