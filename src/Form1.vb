@@ -356,7 +356,7 @@ Public Class Form1
         ' table makes this function return False, the same as a wrong file.
         Call pvsbUpdateTable(Con, iRet)
         If iRet <> -1 Then
-            Return pvfncIsDbCorrect
+            GoTo ExitIdentErr
         End If
 		sqlstr = "SELECT * FROM " & stTargetTBL & " ORDER BY 元号ID DESC"
 
@@ -453,10 +453,10 @@ IdentErr:
         Dim dr As OleDbDataReader = cmd1.ExecuteReader
 
         If dr.Read = True Then
-            dr.Close()
-            dr = Nothing
             iRet = -1
         End If
+        dr.Close()
+        dr = Nothing
 
         '追加
         If iRet = -1 Then
@@ -630,6 +630,7 @@ ExitIdentErr:
 
 IdentErr:
 		MessageBox.Show(Me, Err.Number & " " & Err.Description, 0, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+		Con.Dispose()
 		Resume ExitIdentErr
 
 	End Sub
@@ -784,6 +785,8 @@ ExitIdentErr:
         Exit Function
 IdentErr:
         MessageBox.Show(Me, Err.Number & " " & Err.Description, "未対応のｴﾗｰ", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Con.Dispose()
+        pvfncExistGengo = True
         Resume ExitIdentErr
 
     End Function
